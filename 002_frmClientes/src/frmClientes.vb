@@ -1,0 +1,299 @@
+Imports Clientes.Lanvevio.BLL
+Imports Modelo.Lanvevio.Modelo
+Imports frmClientes.Lanvevio
+
+Public Class frmClientes
+
+    ''' <summary>
+    ''' Variável para controle do modo de Ações CRUD  - se NOVO ou EDITAR
+    ''' </summary>
+    ''' 
+    Dim _modoAtualizar = VariaveisPublicas.ModeAtualizar.ModeNenhum
+
+    ''' <summary>
+    ''' armazerna o cliente atual que esta sendo Editado
+    ''' </summary>
+    Dim _ClienteAtual As Cliente = Nothing
+
+    ''' <summary>
+    ''' Sair do Formulário
+    ''' </summary>
+    Private Sub toolStripSair_Click(sender As Object, e As EventArgs) Handles toolStripSair.Click
+
+        Me.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' Carregar os combos box ao entrar no form
+    ''' </summary>    
+    Private Sub frmClientes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        Dim tabela As DataTable = Nothing
+        Dim bllCliente As New ClienteBLL()
+
+        ' The concatenation yields "ativo=1", so only active states are offered.
+        tabela = bllCliente.getTabela("Select id, nome from Estados where ativo=" & 1)
+        preencheComboBox(cboEstado, tabela)
+        tabela = bllCliente.getTabela("Select bairroid, nome from Bairros")
+        preencheComboBox(cboBairro, tabela)
+
+        ' True leaves the fields editable and enables New, Edit, Delete and Search, while Save and
+        ' Cancel stay disabled.
+        BloqueiaDesbloqueiaTextBox(True)
+        HabilitaDesabilitaButtons(True)
+
+    End Sub
+
+    ''' <summary>
+    ''' Preencher os dados do objeto ComboBoxa partir da consulta de tabela
+    ''' </summary>
+    ''' <param name="ctrl">ComboBox a ser preenchido</param>   
+    ''' <param name="tabela">Tabela com os dados a serem exibidos </param>       
+    Private Sub preencheComboBox(ctrl As ComboBox, tabela As DataTable)
+        '
+        '   Objeto ctrl a ser preenchido com os mesmo dados da tabela
+        '
+        '   A primeira coluna da tabela contem o Value ou ValueMember (a chave)
+        '   A segunda coluna da tabela contem o exibido o display ou Display Member
+        '
+        With ctrl
+            ' DataSource goes first because ValueMember and DisplayMember name columns of the
+            ' bound table. The table needs at least two columns.
+            .DataSource = tabela
+            .DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+            .ValueMember = tabela.Columns(0).ColumnName
+            .DisplayMember = tabela.Columns(1).ColumnName
+            ' Binding selects the first row, so this comes last to leave the combo empty until a
+            ' customer is shown.
+            .SelectedIndex = -1
+        End With
+
+    End Sub
+
+    ''' <summary>
+    ''' Exibe o cliente informado com o código
+    ''' </summary>
+    ''' <param name="id">Chave primária do cliente</param>    
+    Private Sub verRegistro(id As Integer)
+        ' 
+        ' Preencher os Controles do Form com os dado encontrados.
+        '
+        Dim bll As New ClienteBLL
+        Dim oCliente As Cliente = bll.GetCliente(id)
+        ' This is assigned even when the lookup returns Nothing, so a failed search also clears
+        ' the stored record while the previous values stay on screen.
+        _ClienteAtual = oCliente   ' Armazena o registro que será atualizado
+
+        If oCliente IsNot Nothing Then ' Existe
+            txtCodigo.Text = oCliente.ClienteId
+            txtNome.Text = oCliente.Nome
+            txtTelefone.Text = oCliente.Telefone
+            txtCelular.Text = oCliente.Celular
+            txtContato.Text = oCliente.Contato
+            txtEndereco.Text = oCliente.Endereco
+            txtCep.Text = oCliente.Cep
+            ' SelectedValue is matched against the ValueMember column set in preencheComboBox. A
+            ' customer whose state is not active is not in this list.
+            cboEstado.SelectedValue = oCliente.Estado
+            cboBairro.SelectedValue = oCliente.Bairro
+            txtObservacao.Text = oCliente.Observacao
+        Else
+            ' Não existe o cliente com o ID informado
+            MessageBox.Show("Registro não encontrado.", "Exibir", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Procurar  um Cliente - localizando pelo nome
+    ''' </summary>
+    Private Sub toolStripProcurar_Click(sender As Object, e As EventArgs) Handles toolStripProcurar.Click
+        '
+        Dim dialogo As New frmProcurarCliente
+        dialogo.ShowDialog()
+        If dialogo.DialogResult.Equals(DialogResult.OK) Then
+            ' The search dialog must leave the customer id in its Tag. The string is converted to
+            ' Integer implicitly, so a non-numeric Tag throws.
+            verRegistro(dialogo.Tag.ToString)
+        End If
+        ' A form shown with ShowDialog is not disposed when it closes, so it is released here
+        ' after its Tag has been read.
+        dialogo.Dispose()
+
+    End Sub
+
+    ''' <summary>
+    ''' Habilitar e Desabilitar botões e Menus
+    ''' </summary>
+    Private Sub HabilitaDesabilitaButtons(value As Boolean)
+
+        '
+        '   Habilita e Desabilita os botões e menus
+        '
+        toolStripNovo.Enabled = value
+        toolStripEditar.Enabled = value
+        toolStripDeletar.Enabled = value
+        '
+        toolStripSalvar.Enabled = Not value
+        toolStripCancelar.Enabled = Not value
+        '
+        toolStripProcurar.Enabled = value
+        '
+        menuItemNew.Enabled = value
+        menuItemEdit.Enabled = value
+        menuItemDelete.Enabled = value
+        menuItemSearch.Enabled = value
+        '
+        menuItemSave.Enabled = Not value
+        menuItemCancel.Enabled = Not value
+        '
+        menuItemSearch.Enabled = value
+        btnLocalizar.Enabled = value
+
+    End Sub
+
+    ''' <summary>
+    ''' Bloquear e Desbloquear TextBox
+    ''' </summary>   
+    Private Sub BloqueiaDesbloqueiaTextBox(value As Boolean)
+
+        ' Only direct children of the form are visited. All the text boxes and combos sit directly
+        ' on the form.
+        For Each c As Control In Me.Controls
+            ' TextBox
+            If TypeOf c Is TextBox Then
+                c.Enabled = value
+                ' The colour is only reset when enabling, so txtCodigo's GhostWhite becomes White.
+                If value.Equals(True) Then
+                    c.BackColor = Color.White
+                End If
+            End If
+            '
+            ' ComboBox
+            If TypeOf c Is ComboBox Then
+                c.Enabled = value
+                If value.Equals(True) Then
+                    c.BackColor = Color.White
+                End If
+            End If
+
+        Next
+
+    End Sub
+
+    Private Sub toolStripCancelar_Click(sender As Object, e As EventArgs) Handles toolStripCancelar.Click
+
+    End Sub
+
+    Private Sub toolStripNovo_Click(sender As Object, e As EventArgs) Handles toolStripNovo.Click
+
+    End Sub
+
+    Private Sub toolStripDeletar_Click(sender As Object, e As EventArgs) Handles toolStripDeletar.Click
+
+    End Sub
+
+    Private Sub toolStripEditar_Click(sender As Object, e As EventArgs) Handles toolStripEditar.Click
+
+    End Sub
+
+    Private Sub toolStripSalvar_Click(sender As Object, e As EventArgs) Handles toolStripSalvar.Click
+
+    End Sub
+
+    ''' <summary>
+    ''' Limpar os Controles TextBox
+    ''' </summary>
+    Public Sub LimparTextBox()
+
+        Dim controles As IEnumerable(Of Object) = Me.Controls.Cast(Of Object)()
+        For Each con As Control In controles
+            '
+            If con.Controls.Count > 0 Then
+                LimparTextBox()
+            Else
+                Dim tipoControle As Type = con.GetType()
+                ' Controls are matched by the lower-cased type name, so subclasses with other
+                ' names are skipped.
+                Dim nomeTipo As String = tipoControle.Name.ToLower()
+                If nomeTipo = "textbox" Then
+                    ' A Tag of "N" marks a numeric field that resets to "0". The "Required" tags
+                    ' fall to the empty-text branch.
+                    If con.Tag IsNot Nothing AndAlso con.Tag.ToString = "N" Then
+                        con.Text = "0"
+                    Else
+                        con.Text = ""
+                    End If
+                ElseIf nomeTipo = "datetimepicker" Then
+                    Dim dt As DateTimePicker = con
+                    dt.Value = DateTime.Now
+                    dt.Checked = False
+                ElseIf nomeTipo = "checkbox" Then
+                    Dim dt As CheckBox = con
+                    dt.Checked = False
+                ElseIf nomeTipo = "combobox" Then
+                    Dim cb As ComboBox = con
+                    cb.SelectedIndex = -1
+                End If
+            End If
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' Localizar Cliente
+    ''' </summary>
+    Private Sub btnLocalizar_Click(sender As Object, e As EventArgs) Handles btnLocalizar.Click
+
+        If txtCodigo.Text = String.Empty Then
+            MessageBox.Show("Informe o código do cliente...", "Localizar", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        '
+        Dim codigo As Integer = Convert.ToInt32(txtCodigo.Text)
+        verRegistro(codigo)
+
+    End Sub
+
+    ''' <summary>
+    ''' Valida o Campo - apenas números 
+    ''' </summary>
+    Private Sub txtCodigo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo.KeyPress
+        ' apenas números
+        If (Not Char.IsNumber(e.KeyChar) And Not e.KeyChar = vbBack) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Valida o Campo - apenas números 
+    ''' </summary>
+    Private Sub txtTelefone_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTelefone.KeyPress
+        ' apenas números
+        If (Not Char.IsNumber(e.KeyChar) And Not e.KeyChar = vbBack) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Valida o Campo - apenas números 
+    ''' </summary>
+    Private Sub txtCelular_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCelular.KeyPress
+        ' apenas números
+        If (Not Char.IsNumber(e.KeyChar) And Not e.KeyChar = vbBack) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub frmClientes_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        '   Tecla ENTER - Muda o Foco
+        If e.KeyChar = System.Convert.ToChar(Keys.Enter) Then
+            e.Handled = True
+            SendKeys.Send("{TAB}")
+        End If
+
+    End Sub
+
+
+End Class
