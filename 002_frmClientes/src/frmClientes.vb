@@ -18,7 +18,7 @@ Public Class frmClientes
     ''' <summary>
     ''' Sair do Formulário
     ''' </summary>
-    Private Sub toolStripSair_Click(sender As Object, e As EventArgs) Handles toolStripSair.Click
+    Private Sub toolStripSair_Click(sender As Object, e As EventArgs) Handles toolStripSair.Click, menuItemExit.Click
 
         Me.Close()
 
@@ -108,7 +108,7 @@ Public Class frmClientes
     ''' <summary>
     ''' Procurar  um Cliente - localizando pelo nome
     ''' </summary>
-    Private Sub toolStripProcurar_Click(sender As Object, e As EventArgs) Handles toolStripProcurar.Click
+    Private Sub toolStripProcurar_Click(sender As Object, e As EventArgs) Handles toolStripProcurar.Click, menuItemSearch.Click
         '
         Dim dialogo As New frmProcurarCliente
         dialogo.ShowDialog()
@@ -182,23 +182,105 @@ Public Class frmClientes
 
     End Sub
 
-    Private Sub toolStripCancelar_Click(sender As Object, e As EventArgs) Handles toolStripCancelar.Click
+    ''' <summary>
+    ''' Cancelar a inclusão ou edição e voltar ao cliente exibido
+    ''' </summary>
+    Private Sub toolStripCancelar_Click(sender As Object, e As EventArgs) Handles toolStripCancelar.Click, menuItemCancel.Click
+
+        ErrorProvider.Clear()
+        _modoAtualizar = VariaveisPublicas.ModeAtualizar.ModeNenhum
+        HabilitaDesabilitaButtons(True)
+        LimparTextBox()
+        If _ClienteAtual IsNot Nothing Then
+            verRegistro(_ClienteAtual.ClienteId)
+        End If
 
     End Sub
 
-    Private Sub toolStripNovo_Click(sender As Object, e As EventArgs) Handles toolStripNovo.Click
+    ''' <summary>
+    ''' Incluir um novo Cliente
+    ''' </summary>
+    Private Sub toolStripNovo_Click(sender As Object, e As EventArgs) Handles toolStripNovo.Click, menuItemNew.Click
+
+        LimparTextBox()
+        _modoAtualizar = VariaveisPublicas.ModeAtualizar.ModoIncluir
+        HabilitaDesabilitaButtons(False)
+        txtNome.Focus()
 
     End Sub
 
-    Private Sub toolStripDeletar_Click(sender As Object, e As EventArgs) Handles toolStripDeletar.Click
+    ''' <summary>
+    ''' Deletar o Cliente exibido
+    ''' </summary>
+    Private Sub toolStripDeletar_Click(sender As Object, e As EventArgs) Handles toolStripDeletar.Click, menuItemDelete.Click
+
+        If _ClienteAtual Is Nothing Then
+            MessageBox.Show("Localize o cliente a ser deletado...", "Deletar", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        '
+        If MessageBox.Show("Confirma a exclusão do cliente " & _ClienteAtual.Nome & "?", "Deletar", MessageBoxButtons.YesNo, MessageBoxIcon.Question).Equals(DialogResult.Yes) Then
+            Dim bll As New ClienteBLL
+            bll.DeleteCliente(_ClienteAtual.ClienteId)
+            LimparTextBox()
+            _ClienteAtual = Nothing
+        End If
 
     End Sub
 
-    Private Sub toolStripEditar_Click(sender As Object, e As EventArgs) Handles toolStripEditar.Click
+    ''' <summary>
+    ''' Editar o Cliente exibido
+    ''' </summary>
+    Private Sub toolStripEditar_Click(sender As Object, e As EventArgs) Handles toolStripEditar.Click, menuItemEdit.Click
+
+        If _ClienteAtual Is Nothing Then
+            MessageBox.Show("Localize o cliente a ser editado...", "Editar", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        '
+        _modoAtualizar = VariaveisPublicas.ModeAtualizar.ModeEditar
+        HabilitaDesabilitaButtons(False)
+        txtNome.Focus()
 
     End Sub
 
-    Private Sub toolStripSalvar_Click(sender As Object, e As EventArgs) Handles toolStripSalvar.Click
+    ''' <summary>
+    ''' Salvar o Cliente novo ou editado
+    ''' </summary>
+    Private Sub toolStripSalvar_Click(sender As Object, e As EventArgs) Handles toolStripSalvar.Click, menuItemSave.Click
+
+        ' Os TextBox com Tag "Required" não podem ficar vazios.
+        Dim valido As Boolean = True
+        For Each c As Control In Me.Controls
+            If TypeOf c Is TextBox AndAlso "Required".Equals(c.Tag) Then
+                If c.Text.Trim = String.Empty Then
+                    ErrorProvider.SetError(c, "Campo obrigatório.")
+                    valido = False
+                Else
+                    ErrorProvider.SetError(c, String.Empty)
+                End If
+            End If
+        Next
+        If Not valido Then
+            Return
+        End If
+        '
+        ' Combos sem seleção gravam 0.
+        Dim oCliente As New Cliente With {.Nome = txtNome.Text, .Telefone = txtTelefone.Text, .Celular = txtCelular.Text,
+                                          .Contato = txtContato.Text, .Endereco = txtEndereco.Text, .Cep = txtCep.Text,
+                                          .Estado = cboEstado.SelectedValue, .Bairro = cboBairro.SelectedValue,
+                                          .Observacao = txtObservacao.Text}
+        Dim bll As New ClienteBLL
+        If _modoAtualizar.Equals(VariaveisPublicas.ModeAtualizar.ModoIncluir) Then
+            oCliente.ClienteId = bll.InsertCliente(oCliente)
+        Else
+            oCliente.ClienteId = _ClienteAtual.ClienteId
+            bll.UpdateCliente(oCliente)
+        End If
+        _ClienteAtual = oCliente
+        txtCodigo.Text = oCliente.ClienteId
+        _modoAtualizar = VariaveisPublicas.ModeAtualizar.ModeNenhum
+        HabilitaDesabilitaButtons(True)
 
     End Sub
 
@@ -234,6 +316,9 @@ Public Class frmClientes
                     dt.Checked = False
                 ElseIf nomeTipo = "combobox" Then
                     Dim cb As ComboBox = con
+                    cb.SelectedIndex = -1
+                    ' Under Mono the first -1 moves a bound list back to its first row, which selects it;
+                    ' the second clears it.
                     cb.SelectedIndex = -1
                 End If
             End If

@@ -48,6 +48,54 @@ Public Class ClienteBLL
         End Using
     End Function
 
+    ''' <summary>
+    ''' Inclui o cliente e devolve o código gerado.
+    ''' </summary>
+    Public Function InsertCliente(ByVal oCliente As Cliente) As Integer
+        Using db As New SqlServerDatabase()
+            db.PrepareQuery("INSERT INTO Clientes (Nome, Telefone, Celular, Contato, Endereco, Cep, Estado, Bairro, Observacao) " &
+                            "VALUES (@Nome, @Telefone, @Celular, @Contato, @Endereco, @Cep, @Estado, @Bairro, @Observacao)")
+            AddParametros(db, oCliente)
+            db.ExecuteActionQuery()
+            db.PrepareQuery("SELECT MAX(ClienteId) FROM Clientes")
+            Return CInt(db.GetFieldValue())
+        End Using
+    End Function
+
+    Public Sub UpdateCliente(ByVal oCliente As Cliente)
+        Using db As New SqlServerDatabase()
+            db.PrepareQuery("UPDATE Clientes SET Nome = @Nome, Telefone = @Telefone, Celular = @Celular, Contato = @Contato, " &
+                            "Endereco = @Endereco, Cep = @Cep, Estado = @Estado, Bairro = @Bairro, Observacao = @Observacao " &
+                            "WHERE ClienteId = @ClienteId")
+            AddParametros(db, oCliente)
+            db.AddParameter("@ClienteId", oCliente.ClienteId)
+            db.ExecuteActionQuery()
+        End Using
+    End Sub
+
+    Public Sub DeleteCliente(ByVal id As Integer)
+        Using db As New SqlServerDatabase()
+            db.PrepareQuery("DELETE FROM Clientes WHERE ClienteId = @ClienteId")
+            db.AddParameter("@ClienteId", id)
+            db.ExecuteActionQuery()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Os parâmetros na ordem das colunas do INSERT e do UPDATE.
+    ''' </summary>
+    Private Sub AddParametros(ByVal db As SqlServerDatabase, ByVal oCliente As Cliente)
+        db.AddParameter("@Nome", oCliente.Nome)
+        db.AddParameter("@Telefone", oCliente.Telefone)
+        db.AddParameter("@Celular", oCliente.Celular)
+        db.AddParameter("@Contato", oCliente.Contato)
+        db.AddParameter("@Endereco", oCliente.Endereco)
+        db.AddParameter("@Cep", oCliente.Cep)
+        db.AddParameter("@Estado", oCliente.Estado)
+        db.AddParameter("@Bairro", oCliente.Bairro)
+        db.AddParameter("@Observacao", oCliente.Observacao)
+    End Sub
+
     Private Function NovoCliente(ByVal linha As DataRow) As Cliente
         ' Colunas de texto nulas voltam como String.Empty.
         Return New Cliente With {
