@@ -86,6 +86,8 @@ Public Class frmClientes
         _ClienteAtual = oCliente   ' Armazena o registro que será atualizado
 
         If oCliente IsNot Nothing Then ' Existe
+            ' Clears the combos first, so a key missing from a list leaves it empty under Mono too.
+            LimparTextBox()
             txtCodigo.Text = oCliente.ClienteId
             txtNome.Text = oCliente.Nome
             txtTelefone.Text = oCliente.Telefone

@@ -52,10 +52,18 @@ Public Class frmClientesTests
     End Sub
 
     <Fact>
-    Public Sub Localizar_ShowsEveryFieldAndBothCombos()
+    Public Sub Localizar_ShowsEveryFieldAndBothCombos_EmptyWhenTheKeyIsNotListed()
         Dim oCliente = Criar()
         Localizar(oCliente.ClienteId)
         AssertExibe(oCliente)
+
+        Dim inativo = Criar()
+        inativo.Estado = 4
+        inativo.Bairro = 0
+        bll.UpdateCliente(inativo)
+        Localizar(inativo.ClienteId)
+        Assert.Equal(inativo.Nome, Campo(form, "txtNome").Text)
+        Assert.Equal({-1, -1}, {CType(Campo(form, "cboEstado"), ComboBox).SelectedIndex, CType(Campo(form, "cboBairro"), ComboBox).SelectedIndex})
     End Sub
 
     <Fact>
