@@ -173,13 +173,12 @@ Public Class frmClientesTests
         Assert.Equal("", form.ErrorProvider.GetError(Campo(form, "txtNome")))
         Assert.Equal(Inicio, Habilitados())
 
-        Dim outro As New frmClientesTests()
-        outro.Preencher("Digitado", "1")
-        Botao(outro.form, "toolStripNovo").PerformClick()
-        outro.Preencher("Digitado", "1")
-        Botao(outro.form, "toolStripCancelar").PerformClick()
-        Assert.Equal("", Campo(outro.form, "txtNome").Text)
-        outro.Dispose()
+        Dim vazio = NovoForm()
+        Botao(vazio, "toolStripNovo").PerformClick()
+        Campo(vazio, "txtNome").Text = "Digitado"
+        Botao(vazio, "toolStripCancelar").PerformClick()
+        Assert.Equal("", Campo(vazio, "txtNome").Text)
+        vazio.Dispose()
     End Sub
 
     <Fact>
