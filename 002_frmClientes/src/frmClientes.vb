@@ -192,9 +192,10 @@ Public Class frmClientes
         ErrorProvider.Clear()
         _modoAtualizar = VariaveisPublicas.ModeAtualizar.ModeNenhum
         HabilitaDesabilitaButtons(True)
-        LimparTextBox()
         If _ClienteAtual IsNot Nothing Then
             verRegistro(_ClienteAtual.ClienteId)
+        Else
+            LimparTextBox()
         End If
 
     End Sub
