@@ -87,7 +87,7 @@ Public Class frmClientesTests
                   Sub(dialogo)
                       linhas = CType(dialogo.Controls("listView1"), ListView).Items.Count
                       dialogo.Controls("txtNome").Text = oCliente.Nome
-                      Tecla(dialogo.Controls("txtNome"), ChrW(13))
+                      Tecla(dialogo.Controls("listView1"), ChrW(13))
                   End Sub)
         Assert.Equal(bll.GetClientes().Length, linhas)
         AssertExibe(oCliente)
