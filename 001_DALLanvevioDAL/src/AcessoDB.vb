@@ -54,6 +54,9 @@ Public MustInherit Class AcessoDB
             Command.CommandText = stringSql
         Else
             _setPrepare = False
+            ' Setting the same text again makes a provider that bound the prepared command to
+            ' its first parameter objects (Npgsql) read the parameters added for this run.
+            Command.CommandText = stringSql
         End If
 
     End Sub

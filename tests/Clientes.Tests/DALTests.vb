@@ -47,6 +47,15 @@ Public Class DALTests
         End Using
     End Function
 
+    Private Function Nomes() As String()
+        Using db As New SqlServerDatabase()
+            db.PrepareQuery("SELECT Nome FROM Clientes WHERE Nome LIKE @Nome ORDER BY Nome")
+            db.AddParameter("@Nome", marca & "%")
+            Dim tabela = db.GetDataTable()
+            Return If(tabela Is Nothing, New String() {}, tabela.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Nome"))).ToArray())
+        End Using
+    End Function
+
     Private Shared ReadOnly Property LogDoDia As String
         Get
             Return "c:\dados\log\ExceptionLog" & DateTime.Now.ToString("MMddyyyy") & ".txt"
@@ -116,6 +125,7 @@ Public Class DALTests
             Assert.Equal(1, Inserir(db, " 1"))
             Assert.Equal(0, db.Comando.Parameters.Count)
             Inserir(db, " 2")
+            Assert.Equal({marca & " 1", marca & " 2"}, Nomes())
             db.PrepareQuery("UPDATE Clientes SET Telefone = @Telefone WHERE Nome LIKE @Nome")
             db.AddParameter("@Telefone", "1")
             db.AddParameter("@Nome", marca & "%")
@@ -140,7 +150,7 @@ Public Class DALTests
                 Inserir(db, " 2")
                 If confirmar Then db.CommitTransaction() Else db.RollbackTransaction()
             End Using
-            Assert.Equal(If(confirmar, 2, 0), Contar())
+            Assert.Equal(If(confirmar, {marca & " 1", marca & " 2"}, New String() {}), Nomes())
         Next
         Using db As New SqlServerDatabase()
             Assert.Throws(Of InvalidOperationException)(Sub() db.CommitTransaction())
