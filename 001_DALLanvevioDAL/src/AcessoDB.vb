@@ -106,28 +106,57 @@ Public MustInherit Class AcessoDB
 
     End Function
 
+    ''' <summary>
+    ''' RecordExists, RecordCount and GetFieldValue open the connection as ExecuteActionQuery does,
+    ''' run inside its pending transaction, and close the connection, on failure too, unless
+    ''' SetTransaction is True. The Fill methods take the pending transaction too.
+    ''' </summary>
+    Private Sub AbrirConexao()
+        If Connection.State.Equals(ConnectionState.Closed) Then
+            Connection.Open()
+        End If
+        Command.Transaction = Transaction
+    End Sub
+
+    Private Sub FecharConexao()
+        If SetTransaction.Equals(False) Then
+            Connection.Close()
+        End If
+    End Sub
+
     Public Function RecordExists() As Boolean
-        Connection.Open()
-        Dim query As System.Data.IDataReader = Command.ExecuteReader(CommandBehavior.SingleResult)
-        Dim result As Boolean = query.Read()
-        query.Close()
-        Connection.Close()
-        Return result
+        AbrirConexao()
+        Dim query As System.Data.IDataReader = Nothing
+        Try
+            query = Command.ExecuteReader(CommandBehavior.SingleResult)
+            Dim result As Boolean = query.Read()
+            Return result
+        Finally
+            If query IsNot Nothing Then query.Close()
+            FecharConexao()
+        End Try
     End Function
 
     Public Function RecordCount() As Integer
-        Connection.Open()
-        ' Suits a single numeric result such as COUNT(*); a DBNull result throws
-        ' InvalidCastException.
-        Dim retorno As Integer = CInt(Command.ExecuteScalar)
-        Connection.Close()
-        Return retorno
+        AbrirConexao()
+        Try
+            ' Suits a single numeric result such as COUNT(*); a DBNull result throws
+            ' InvalidCastException.
+            Dim retorno As Integer = CInt(Command.ExecuteScalar)
+            Return retorno
+        Finally
+            FecharConexao()
+        End Try
     End Function
 
     Public Function GetFieldValue() As Object
-        Connection.Open()
-        Dim valorRetornado As Object = Command.ExecuteScalar
-        Connection.Close()
+        AbrirConexao()
+        Dim valorRetornado As Object
+        Try
+            valorRetornado = Command.ExecuteScalar
+        Finally
+            FecharConexao()
+        End Try
 
         ' ExecuteScalar gives Nothing when no row comes back, and that becomes String.Empty. A
         ' NULL column comes back as DBNull.Value and is returned as is.
@@ -140,6 +169,7 @@ Public MustInherit Class AcessoDB
 
     Public Function FillDataSet() As DataSet
         ' Fill opens a closed connection itself and closes it again afterwards.
+        Command.Transaction = Transaction
         Dim da As System.Data.Common.DbDataAdapter = Factory.CreateDataAdapter
         da.SelectCommand = Command
         Dim ds As New DataSet
@@ -149,6 +179,7 @@ Public MustInherit Class AcessoDB
 
     Public Function GetDataRow() As DataRow
 
+        Command.Transaction = Transaction
         Dim da As System.Data.Common.DbDataAdapter = Factory.CreateDataAdapter
         da.SelectCommand = Command
         Dim ds As New DataSet()
@@ -164,6 +195,7 @@ Public MustInherit Class AcessoDB
 
     Public Function GetDataTable() As DataTable
 
+        Command.Transaction = Transaction
         Dim da As System.Data.Common.DbDataAdapter = Factory.CreateDataAdapter
         da.SelectCommand = Me.Command
         Dim dt As New DataTable()

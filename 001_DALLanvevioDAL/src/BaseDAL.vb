@@ -24,7 +24,8 @@ Public MustInherit Class BaseDAL
 
     ''' <summary>
     ''' Valid only when SetTransaction is True and at least one ExecuteActionQuery has run,
-    ''' because that call is where the transaction is begun.
+    ''' because that call is where the transaction is begun. The next action query begins a new
+    ''' one.
     ''' </summary>
     Public Sub CommitTransaction()
         'verifica
@@ -33,6 +34,7 @@ Public MustInherit Class BaseDAL
         End If
         ' confirmamos a transação estabelecida
         _transaction.Commit()
+        _transaction = Nothing
     End Sub
 
     ''' <summary>
@@ -41,10 +43,11 @@ Public MustInherit Class BaseDAL
     Public Sub RollbackTransaction()
         'verifica
         If _transactionIsSet.Equals(False) Then
-            Throw New InvalidOperationException("SetTransaction não foi definido como true, CommitTransaction é inválido.")
+            Throw New InvalidOperationException("SetTransaction não foi definido como true, RollbackTransaction é inválido.")
         End If
         'desfazemos a transação estabelecida
         _transaction.Rollback()
+        _transaction = Nothing
     End Sub
 
     '--------- ADD Parâmetros de Consultas ----------
@@ -215,7 +218,8 @@ Public MustInherit Class BaseDAL
             'verifica se o parâmetro é nulo
             If (parameterValue IsNot Nothing) Then
                 ' Here only Nothing becomes DBNull, and an empty string is stored as is. Size
-                ' keeps the value set when the parameter was created.
+                ' follows the new text, so a longer value is not cut to the first one's length.
+                _cmd.Parameters(parameterName).Size = parameterValue.Length
                 _cmd.Parameters(parameterName).Value = parameterValue
             Else
                 'seta para DBNull

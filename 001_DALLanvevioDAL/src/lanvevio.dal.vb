@@ -34,12 +34,13 @@ Public NotInheritable Class LogDAL
         Try
 
             ' Create a new EventLog instance.
-            Dim eventLogger As EventLog = New EventLog()
-            eventLogger.Source = sSource
+            Using eventLogger As EventLog = New EventLog()
+                eventLogger.Source = sSource
 
 
-            ' Write an entry to the event log.
-            eventLogger.WriteEntry(message, EventLogEntryType.[Error])
+                ' Write an entry to the event log.
+                eventLogger.WriteEntry(message, EventLogEntryType.[Error])
+            End Using
 
         Catch
         Finally
@@ -104,6 +105,9 @@ Public NotInheritable Class LogDAL
                 Logger.WriteLine(Environment.NewLine & "------------------------------" & Environment.NewLine)
                 Logger.WriteLine(GetCurrentProcess().ProcessName & " : " & Message)
             Else
+                If Not System.IO.Directory.Exists(caminhoLog) Then
+                    System.IO.Directory.CreateDirectory(caminhoLog)
+                End If
                 File = New System.IO.FileStream(logFilePath, System.IO.FileMode.Create, System.IO.FileAccess.Write)
                 Logger = New System.IO.StreamWriter(File)
                 Logger.WriteLine(GetCurrentProcess().ProcessName & " : " & Message)

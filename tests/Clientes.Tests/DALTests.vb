@@ -101,7 +101,7 @@ Public Class DALTests
     End Sub
 
     <Fact>
-    Public Sub AddParameter_FirstCallTypes_LaterCallsChangeOnlyTheValue_NullsBecomeDBNull()
+    Public Sub AddParameter_FirstCallTypes_LaterCallsKeepTheType_NullsBecomeDBNull()
         Using db As New DalVisivel()
             db.PrepareQuery("SELECT 1")
             db.AddParameter("@id", 5)
@@ -114,7 +114,7 @@ Public Class DALTests
             Dim p = db.Comando.Parameters
             Assert.Equal({"Int32", "String", "String", "String", "Object"}, p.Cast(Of DbParameter)().Select(Function(x) x.DbType.ToString()))
             Assert.Equal(7L, p("@id").Value)
-            Assert.Equal({"", "3"}, {p("@texto").Value, p("@texto").Size.ToString()})
+            Assert.Equal({"", "0"}, {p("@texto").Value, p("@texto").Size.ToString()})
             Assert.All({p("@vazio"), p("@nada"), p("@objeto")}, Sub(x) Assert.Equal(DBNull.Value, x.Value))
         End Using
     End Sub
@@ -148,7 +148,13 @@ Public Class DALTests
                 db.SetTransaction = True
                 Inserir(db, " 1")
                 Inserir(db, " 2")
+                db.PrepareQuery(sqlContar)
+                db.AddParameter("@Nome", marca & "%")
+                Assert.Equal({2, 2}, {db.RecordCount(), CInt(db.GetFieldValue())})
+                Assert.True(db.RecordExists())
                 If confirmar Then db.CommitTransaction() Else db.RollbackTransaction()
+                Inserir(db, " 3")
+                db.RollbackTransaction()
             End Using
             Assert.Equal(If(confirmar, {marca & " 1", marca & " 2"}, New String() {}), Nomes())
         Next
@@ -162,6 +168,9 @@ Public Class DALTests
     Public Sub Reads_AnswerFromTheData_EmptyResultsAndNullColumns()
         Using db As New SqlServerDatabase()
             Inserir(db, "", observacao:=Nothing)
+            db.PrepareQuery("SELECT Nome, Observacao FROM Clientes WHERE Nome = @Nome")
+            db.AddParameter("@Nome", "x")
+            Assert.False(db.RecordExists())
             db.PrepareQuery("SELECT Nome, Observacao FROM Clientes WHERE Nome = @Nome")
             db.AddParameter("@Nome", marca)
             Assert.True(db.RecordExists())
@@ -181,6 +190,20 @@ Public Class DALTests
             Assert.Equal(0, db.FillDataSet().Tables(0).Rows.Count)
         End Using
         Assert.Equal(1, Contar())
+    End Sub
+
+    <Fact>
+    Public Sub Reads_ThatFail_LeaveTheConnectionClosed()
+        Using db As New DalVisivel()
+            db.PrepareQuery("SELECT x FROM TabelaInexistente")
+            Assert.ThrowsAny(Of DbException)(Function() db.RecordExists())
+            Assert.Equal(ConnectionState.Closed, db.Comando.Connection.State)
+            Assert.ThrowsAny(Of DbException)(Function() db.GetFieldValue())
+            Assert.Equal(ConnectionState.Closed, db.Comando.Connection.State)
+            db.PrepareQuery("SELECT NULL")
+            Assert.Throws(Of InvalidCastException)(Function() db.RecordCount())
+            Assert.Equal(ConnectionState.Closed, db.Comando.Connection.State)
+        End Using
     End Sub
 
     <Fact>
