@@ -290,13 +290,14 @@ Public Class frmClientes
     ''' <summary>
     ''' Limpar os Controles TextBox
     ''' </summary>
-    Public Sub LimparTextBox()
+    ''' <param name="pai">Container cujos controles são limpos; o formulário quando omitido</param>
+    Public Sub LimparTextBox(Optional pai As Control = Nothing)
 
-        Dim controles As IEnumerable(Of Object) = Me.Controls.Cast(Of Object)()
+        Dim controles As IEnumerable(Of Object) = If(pai, Me).Controls.Cast(Of Object)()
         For Each con As Control In controles
             '
             If con.Controls.Count > 0 Then
-                LimparTextBox()
+                LimparTextBox(con)
             Else
                 Dim tipoControle As Type = con.GetType()
                 ' Controls are matched by the lower-cased type name, so subclasses with other
@@ -339,7 +340,9 @@ Public Class frmClientes
             Return
         End If
         '
-        Dim codigo As Integer = Convert.ToInt32(txtCodigo.Text)
+        ' A code that is not a valid number (pasted text, too many digits) stays 0 and finds no customer.
+        Dim codigo As Integer = 0
+        Integer.TryParse(txtCodigo.Text, codigo)
         verRegistro(codigo)
 
     End Sub

@@ -62,7 +62,9 @@ Public Class frmProcurarCliente
         Dim lvItem As ListViewItem
 
         ' Localiza o item  com o valor digitado 
-        lvItem = listView1.FindItemWithText(txtCodigo.Text)
+        ' Only the code column is searched: the one-argument overload also matches the name and
+        ' phone columns. An empty list has no start index, so it finds nothing.
+        lvItem = If(listView1.Items.Count > 0, listView1.FindItemWithText(txtCodigo.Text, False, 0), Nothing)
 
         ' Unlike the other fields, no match leaves the selection unchanged instead of returning to
         ' the top row.

@@ -83,13 +83,18 @@ Public Class frmClientesTests
         Assert.Equal("", Campo(form, "txtNome").Text)
 
         Dim linhas As Integer
+        Dim porCodigo As Object = Nothing
         ComJanela(Sub() Botao(form, "toolStripProcurar").PerformClick(),
                   Sub(dialogo)
-                      linhas = CType(dialogo.Controls("listView1"), ListView).Items.Count
+                      Dim lista = CType(dialogo.Controls("listView1"), ListView)
+                      linhas = lista.Items.Count
+                      dialogo.Controls("txtCodigo").Text = oCliente.Celular.Substring(0, 7)
+                      porCodigo = lista.FocusedItem.Tag
                       dialogo.Controls("txtNome").Text = oCliente.Nome
-                      Tecla(dialogo.Controls("listView1"), ChrW(13))
+                      Tecla(lista, ChrW(13))
                   End Sub)
         Assert.Equal(bll.GetClientes().Length, linhas)
+        Assert.NotEqual(oCliente.ClienteId, porCodigo)
         AssertExibe(oCliente)
     End Sub
 
@@ -109,6 +114,16 @@ Public Class frmClientesTests
         Assert.Equal({"Novo Cliente", "1144445555", "12345678", ""}, {salvo.Nome, salvo.Telefone, salvo.Cep, salvo.Celular})
         Assert.Equal({3, 2}, {salvo.Estado, salvo.Bairro})
         Assert.Equal(Inicio, Habilitados())
+    End Sub
+
+    <Fact>
+    Public Sub Novo_ClearsTheFieldsInsideAContainerToo()
+        Dim dentro As New TextBox With {.Text = "Digitado"}
+        Dim painel As New Panel()
+        painel.Controls.Add(dentro)
+        form.Controls.Add(painel)
+        Botao(form, "toolStripNovo").PerformClick()
+        Assert.Equal("", dentro.Text)
     End Sub
 
     <Fact>
