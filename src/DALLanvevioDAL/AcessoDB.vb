@@ -129,8 +129,7 @@ Public MustInherit Class AcessoDB
         Dim query As System.Data.IDataReader = Nothing
         Try
             query = Command.ExecuteReader(CommandBehavior.SingleResult)
-            Dim result As Boolean = query.Read()
-            Return result
+            Return query.Read()
         Finally
             If query IsNot Nothing Then query.Close()
             FecharConexao()
@@ -142,8 +141,7 @@ Public MustInherit Class AcessoDB
         Try
             ' Suits a single numeric result such as COUNT(*); a DBNull result throws
             ' InvalidCastException.
-            Dim retorno As Integer = CInt(Command.ExecuteScalar)
-            Return retorno
+            Return CInt(Command.ExecuteScalar)
         Finally
             FecharConexao()
         End Try
