@@ -32,8 +32,8 @@ Public Class frmClientes
         Dim tabela As DataTable = Nothing
         Dim bllCliente As New ClienteBLL()
 
-        ' The concatenation yields "ativo=1", so only active states are offered.
-        tabela = bllCliente.getTabela("Select id, nome from Estados where ativo=" & 1)
+        ' Only active states are offered.
+        tabela = bllCliente.getTabela("Select id, nome from Estados where ativo=1")
         preencheComboBox(cboEstado, tabela)
         tabela = bllCliente.getTabela("Select bairroid, nome from Bairros")
         preencheComboBox(cboBairro, tabela)
@@ -293,16 +293,14 @@ Public Class frmClientes
     ''' <param name="pai">Container cujos controles são limpos; o formulário quando omitido</param>
     Public Sub LimparTextBox(Optional pai As Control = Nothing)
 
-        Dim controles As IEnumerable(Of Object) = If(pai, Me).Controls.Cast(Of Object)()
-        For Each con As Control In controles
+        For Each con As Control In If(pai, Me).Controls
             '
             If con.Controls.Count > 0 Then
                 LimparTextBox(con)
             Else
-                Dim tipoControle As Type = con.GetType()
                 ' Controls are matched by the lower-cased type name, so subclasses with other
                 ' names are skipped.
-                Dim nomeTipo As String = tipoControle.Name.ToLower()
+                Dim nomeTipo As String = con.GetType().Name.ToLower()
                 If nomeTipo = "textbox" Then
                     ' A Tag of "N" marks a numeric field that resets to "0". The "Required" tags
                     ' fall to the empty-text branch.
@@ -316,8 +314,8 @@ Public Class frmClientes
                     dt.Value = DateTime.Now
                     dt.Checked = False
                 ElseIf nomeTipo = "checkbox" Then
-                    Dim dt As CheckBox = con
-                    dt.Checked = False
+                    Dim chk As CheckBox = con
+                    chk.Checked = False
                 ElseIf nomeTipo = "combobox" Then
                     Dim cb As ComboBox = con
                     cb.SelectedIndex = -1
