@@ -8,7 +8,7 @@ Imports Clientes.Lanvevio.BLL
 ''' </summary>
 Public Class frmProcurarCliente
 
-    Private Sub frmProcurar_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmProcurarCliente_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' Column order fixes the SubItems indexes the search handlers read: 1 name, 2 phone, 3
         ' mobile.
         listView1.Columns.Add("Cod.", 60, HorizontalAlignment.Left)
@@ -21,9 +21,9 @@ Public Class frmProcurarCliente
 
     Private Sub carregaClientes()
 
-        Dim cliente As ClienteBLL = New ClienteBLL()
+        Dim bllCliente As New ClienteBLL()
 
-        Dim ListaClientes() As Cliente = cliente.GetClientes()
+        Dim ListaClientes() As Cliente = bllCliente.GetClientes()
 
         ' When GetClientes returns Nothing the grid stays empty and nothing is preselected.
         If ListaClientes IsNot Nothing Then
@@ -57,7 +57,7 @@ Public Class frmProcurarCliente
 
     End Sub
 
-    Private Sub textCodigo_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtCodigo.TextChanged
+    Private Sub txtCodigo_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtCodigo.TextChanged
 
         Dim lvItem As ListViewItem
 
@@ -78,7 +78,7 @@ Public Class frmProcurarCliente
     End Sub
 
 
-    Private Sub textNome_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtNome.TextChanged
+    Private Sub txtNome_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtNome.TextChanged
         For x As Integer = 0 To listView1.Items.Count - 1
 
             ' StartsWith is case-sensitive, and empty text matches the first row.
@@ -152,9 +152,9 @@ Public Class frmProcurarCliente
     End Sub
 
     Private Sub listView1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles listView1.KeyPress
-        ' Chr(13) is Enter. The code, name and phone boxes repeat this so Enter returns the
-        ' focused row from them too.
-        If e.KeyChar = Chr(13) Then
+        ' Enter arrives as a carriage return. The code, name and phone boxes repeat this so Enter
+        ' returns the focused row from them too.
+        If e.KeyChar = ControlChars.Cr Then
             Me.Tag = listView1.FocusedItem.Tag.ToString()
             Me.DialogResult = DialogResult.OK
             Me.Close()
@@ -162,7 +162,7 @@ Public Class frmProcurarCliente
     End Sub
 
     Private Sub txtTelefone_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTelefone.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Tag = listView1.FocusedItem.Tag.ToString()
             Me.DialogResult = DialogResult.OK
             Me.Close()
@@ -170,7 +170,7 @@ Public Class frmProcurarCliente
     End Sub
 
     Private Sub txtCodigo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCodigo.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Tag = listView1.FocusedItem.Tag.ToString()
             Me.DialogResult = DialogResult.OK
             Me.Close()
@@ -178,7 +178,7 @@ Public Class frmProcurarCliente
     End Sub
 
     Private Sub txtNome_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNome.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Tag = listView1.FocusedItem.Tag.ToString()
             Me.DialogResult = DialogResult.OK
             Me.Close()
